@@ -178,7 +178,7 @@ Public Class Form1
             ' Columns 78-81, 83-84 and 86-87 skip the separators, so "yyyy-mm-dd" becomes
             ' "yyyymmdd", the same as DXQ columns 1-8.
             QSODate = Mid(LoTWArray(LoTWIndex), 78, 4) & Mid(LoTWArray(LoTWIndex), 83, 2) & Mid(LoTWArray(LoTWIndex), 86, 2)
-            If UCase(Mid(LoTWArray(LoTWIndex), 12, 4)) = "CARD" Then    'Card Uploads lack this data, fill in spaces
+            If UCase(Mid(LoTWArray(LoTWIndex), 13, 4)) = "CARD" Then    'Card Uploads lack this data, fill in spaces
                 QSOTime = "        "
             Else
                 ' Columns 89-90, 92-93 and 95-96 give a 6-character hhmmss, the same as DXQ

@@ -35,6 +35,7 @@ Module LoTWcredit
 
     Function QSOIgnoreFileRead(ByVal FileName As String)
         Dim QSOIgnorelines As New List(Of String)
+        If My.Computer.FileSystem.FileExists(FileName) Then Return DXQFileRead(FileName)
         Dim ArrayReturn(QSOIgnorelines.Count - 1) As String
 
         Return ArrayReturn
@@ -285,7 +286,11 @@ Module LoTWcredit
 
     End Function
     Function ReadToFirstNonDigit(ByVal ThisString As String)
-        Return "nilstring"
+        Dim DigitCount As Integer = 0
+        Do While DigitCount < Len(ThisString) AndAlso InStr("0123456789", Mid(ThisString, DigitCount + 1, 1)) > 0
+            DigitCount += 1
+        Loop
+        Return Left(ThisString, DigitCount)
     End Function
 
 End Module
