@@ -13,8 +13,9 @@ Public Class Form1
         DoneButton.Visible = False
     End Sub
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' DoWork sets text on form controls from the worker thread, so this switch keeps WinForms
-        ' from raising cross-thread InvalidOperationException for those calls.
+        ' DoWork reads the file name boxes from the worker thread, so this switch keeps WinForms
+        ' from raising cross-thread InvalidOperationException for those reads. Its writes to the
+        ' form go through Invoke.
         CheckForIllegalCrossThreadCalls = False
         ' Read once at startup, so edits to the ignore file during a session are not seen until
         ' the program is restarted.
@@ -144,8 +145,8 @@ Public Class Form1
         'These two arrays track awards credited to each QSO
         Dim AuditArray(LoTWArray.Length)  'dimension AUDIT file as large as needed
         AuditArray(0) = ("QSONumber,Call,QSO Date Time  Band Mode,Type,Band/Mixed/Mode Award flags,Card or LoTW Confirm flag,QSL Card Sent or LoTW Upload Date")
-        ProgressBarTextBox.Text = "Building index of calls from " & " " & DXQArray.Length & " " & " DXQ file QSOs"
-        Me.Refresh()
+        Me.Invoke(Sub() ProgressBarTextBox.Text = "Building index of calls from " & " " & DXQArray.Length & " " & " DXQ file QSOs")
+        Me.Invoke(Sub() Me.Refresh())
         TmpDXQArray = TmpDXQIndex(DXQArray)   'now we have an index of DX4Win callsigns: first 12 chars call, remainder record pointer
         'copy in two parallel arrays
         Dim JustDXQcallArray(TmpDXQArray.Length)  'first 12 chars
@@ -159,8 +160,8 @@ Public Class Form1
         Next
         'ok, now let's do some searching           
         For LoTWIndex = 0 To LoTWArray.Length - 1   'loop through every LoTW record
-            ProgressBarTextBox.Text = "Processing " & LoTWIndex + 1 & " of " & LoTWArray.Length & " LoTW Award Credits" 'reassure them that you are alive
-            Me.Refresh()
+            Me.Invoke(Sub() ProgressBarTextBox.Text = "Processing " & LoTWIndex + 1 & " of " & LoTWArray.Length & " LoTW Award Credits") 'reassure them that you are alive
+            Me.Invoke(Sub() Me.Refresh())
             'We will try to match on all elements of  Band/Frequency, Modes, Date and Call sign
             If Mid(LoTWArray(LoTWIndex), 42, 1) = "M" Then      'LoTW version gets messed up for CW-15
                 QSOBand = "  " & Mid(LoTWArray(LoTWIndex), 41, 1)   'so if it is then readjust
@@ -330,7 +331,7 @@ Public Class Form1
                 NILArray(NILCount) = QSONumber & "," & QSODate & ",'" & QSOTime & "'," & QSOCall & "," & QSOBand & "," & QSOMode
                 AuditArray(LoTWIndex + 1) = (AuditArray(LoTWIndex + 1) & "," & "NIL - Not In DX4Win Log" & "," & "No exact match for this LoTW record")
             End If
-            NILerrorTextBox.Text = CStr(NILCount)
+            Me.Invoke(Sub() NILerrorTextBox.Text = CStr(NILCount))
         Next
         'Save the NIL file to disk
         Using writer As StreamWriter = New StreamWriter(LoTWfilenameTextBox.Text & ".NIL")
@@ -361,7 +362,8 @@ Public Class Form1
     End Sub
     Private Sub SearchBackgroundWorker_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles SearchBackgroundWorker.RunWorkerCompleted
         ' Done takes the place of the hidden update button; Cancel is hidden because the run has
-        ' finished.
+        ' finished. A search that threw says so in the progress box.
+        If e.Error IsNot Nothing Then ProgressBarTextBox.Text = "Update failed: " & e.Error.Message
         DoneButton.Visible = True
         CancelButton1.Visible = False
     End Sub

@@ -47,6 +47,7 @@ Module LoTWcredit
         Dim templines As New List(Of String) 'filles with temporary file string lines
         Dim ReadFlag As Boolean = False
         Dim Counter As Integer
+        Dim ADIFline As String
 
 
         appdir = My.Application.Info.DirectoryPath
@@ -54,17 +55,18 @@ Module LoTWcredit
         Using DXFreader As New StreamReader(FileName)
             'Step 1, read files
             Do Until DXFreader.EndOfStream
+                ADIFline = DXFreader.ReadLine
                 If ReadFlag Then
-                    If Left(DXFreader.ReadLine, 1) = "<" And
-                        InStr(">", DXFreader.ReadLine) > 0 And
-                         InStr(">", DXFreader.ReadLine) > 0 And
-                          InStr(":", DXFreader.ReadLine) < InStr(":", DXFreader.ReadLine) Then
-                        templines.Add(DXFreader.ReadLine)
+                    If Left(ADIFline, 1) = "<" And
+                        InStr(ADIFline, ">") > 0 And
+                         InStr(ADIFline, ":") > 0 And
+                          InStr(ADIFline, ":") < InStr(ADIFline, ">") Then
+                        templines.Add(ADIFline)
                     End If
                 Else
                     ' Lines up to the "<eoh>" header end are skipped. The compare is lowercased,
                     ' so "<EOH>" also matches.
-                    If LCase(DXFreader.ReadLine) = "<eoh>" Then ReadFlag = True
+                    If LCase(ADIFline) = "<eoh>" Then ReadFlag = True
 
                 End If
             Loop
@@ -72,16 +74,16 @@ Module LoTWcredit
 
         'Step 2, remove field values and remove error strings from TempLines
         For Counter = 0 To templines.Count - 1
-            ' Only lines starting with a digit keep their first 12 characters. All other lines are
+            ' A field line such as "<CALL:5>K1ABC" keeps only its name, "CALL". All other lines are
             ' turned into the placeholder.
-            If InStr("0123456789", Mid(templines(Counter), 1, 1)) > 0 Then
-                templines(Counter) = Mid(templines(Counter), 1, 12)
+            If Mid(templines(Counter), 1, 1) = "<" Then
+                templines(Counter) = Mid(templines(Counter), 2, InStr(templines(Counter), ":") - 2)
             Else
                 templines(Counter) = "0           "
             End If
         Next
         'remove the error strings
-        templines.Remove("0           ")
+        templines.RemoveAll(Function(Line) Line = "0           ")
 
         'now load the templines in the the return array
         Dim ReturnArray(templines.Count - 1) As String

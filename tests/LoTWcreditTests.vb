@@ -57,6 +57,21 @@ Public Class LoTWcreditTests
         File.WriteAllLines(LoTWPath, {"<CALL:6>VK2AAA <QSO_DATE:8>20200505 <QSL_RCVD:1>Y", "<eor>"})
         LoTWArray = LoTWFileRead(LoTWPath)
         Assert.Equal(0, LoTWArray.Length)
+        ' ADIFfieldNames gives the name of each field line after the header's end.
+        File.WriteAllLines(LoTWPath, {"<PROGRAMID:4>LoTW", "<EOH>", "<CALL:6>VK2AAA", "<BAND:3>20M", "<QSL_RCVD:1>Y", "<eor>"})
+        Assert.Equal({"CALL", "BAND", "QSL_RCVD"}, CType(ADIFfieldNames(LoTWPath), String()))
+    End Sub
+
+    ' Shows the form and runs its search as the update button does, pumping messages until it ends.
+    Private Shared Sub RunSearch(ByVal Form As Form1)
+        Form.Show()
+        Form.SearchBackgroundWorker.RunWorkerAsync()
+        Dim Deadline As DateTime = DateTime.Now.AddSeconds(30)
+        Do While Form.SearchBackgroundWorker.IsBusy And DateTime.Now < Deadline
+            Windows.Forms.Application.DoEvents()
+        Loop
+        Assert.False(Form.SearchBackgroundWorker.IsBusy)
+        Assert.True(Form.DoneButton.Visible)
     End Sub
 
     <Fact>
@@ -94,15 +109,8 @@ Public Class LoTWcreditTests
             Form.DXQfilenameTextBox.Text = DXQPath
             DXQArray = DXQFileRead(Form.DXQfilenameTextBox.Text)
             Assert.True(Form.UpdateDXQButton.Enabled)
-            Dim WorkerError As Exception = Nothing
-            AddHandler Form.SearchBackgroundWorker.RunWorkerCompleted, Sub(s, e) WorkerError = e.Error
-            Form.SearchBackgroundWorker.RunWorkerAsync()
-            Dim Deadline As DateTime = DateTime.Now.AddSeconds(30)
-            Do While Form.SearchBackgroundWorker.IsBusy And DateTime.Now < Deadline
-                Windows.Forms.Application.DoEvents()
-            Loop
-            Assert.False(Form.SearchBackgroundWorker.IsBusy)
-            Assert.Null(WorkerError)
+            RunSearch(Form)
+            Assert.Equal("Processing 7 of 7 LoTW Award Credits", Form.ProgressBarTextBox.Text)
             Assert.Equal("2", Form.NILerrorTextBox.Text)
         End Using
 
@@ -131,5 +139,15 @@ Public Class LoTWcreditTests
         Assert.StartsWith("1004        ,VK2DDD      ,20200505           15 SSB   ,CARD,Award (160) was SNN - set to CNN", Audit(4))
         Assert.EndsWith(",NIL - Not In DX4Win Log,No exact match for this LoTW record", Audit(5))
         Assert.EndsWith(",Duplicate QSO in DXQ file,This duplicate record not updated", Audit(7))
+
+        ' A search that throws, here as the .NIL file cannot be written, says so beside Done.
+        File.Delete(LoTWPath & ".NIL")
+        Directory.CreateDirectory(LoTWPath & ".NIL")
+        Using Form As New Form1
+            Form.LoTWfilenameTextBox.Text = LoTWPath
+            Form.DXQfilenameTextBox.Text = DXQPath
+            RunSearch(Form)
+            Assert.StartsWith("Update failed: ", Form.ProgressBarTextBox.Text)
+        End Using
     End Sub
 End Class
