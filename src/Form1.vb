@@ -40,7 +40,7 @@ Public Class Form1
             UpdateDXQButton.Enabled = False
         End If
     End Sub
-    Private Sub LoTWcreditsFile_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles LoTWadifFile.FileOk
+    Private Sub LoTWadifFile_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles LoTWadifFile.FileOk
         LoTWfilenameTextBox.Text = LoTWadifFile.FileName    'Update the textbox when you actually select a file in the Open File dialog box
         LoTWArray = LoTWFileRead(LoTWfilenameTextBox.Text)   'Read into the array the contents of the selected LoTW ADIF file
         'initial editbox contents are credit types
@@ -58,7 +58,7 @@ Public Class Form1
     Private Sub DXQexportFile_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles DXQexportFile.FileOk
         DXQfilenameTextBox.Text = DXQexportFile.FileName    'Update the textbox when you actually select a file in the Open File dialog box
     End Sub
-    Private Sub DX4WINButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DXQButton.Click
+    Private Sub DXQButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DXQButton.Click
         DXQexportFile.ShowDialog()  'Activate the Open File dialog box to choose the DX4Win DXQ log file
         ' ShowDialog returns after FileOk has set the textbox, so this reads the newly chosen
         ' file; on Cancel it rereads whatever path is already in the box.
@@ -124,7 +124,7 @@ Public Class Form1
     Private Sub VUCCawardRButton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VUCCawardRButton.CheckedChanged
         InsertColumn = 166
     End Sub
-    Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles SearchBackgroundWorker.DoWork
+    Private Sub SearchBackgroundWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles SearchBackgroundWorker.DoWork
         Dim DXQIndex As Integer     'point to current QSO in DX4Win records
         Dim DXQStartIndex As Integer    'point to first occurance of this callsign in the DX4Win records
         Dim DXQcallstartindex As Integer    'number of occurances of matching indexed callsign in the DX4Win records
