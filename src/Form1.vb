@@ -127,7 +127,7 @@ Public Class Form1
     Private Sub SearchBackgroundWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles SearchBackgroundWorker.DoWork
         Dim DXQIndex As Integer     'point to current QSO in DX4Win records
         Dim DXQStartIndex As Integer    'point to first occurance of this callsign in the DX4Win records
-        Dim DXQcallstartindex As Integer    'number of occurances of matching indexed callsign in the DX4Win records
+        Dim DXQcallcount As Integer    'number of occurances of matching indexed callsign in the DX4Win records
         Dim DXQStartPtr As Integer      'point to the DX4Win record being compared
         Dim QSOFound As Boolean     'flag if LoTW QSO record was found in DX4Win log 
         Dim AwardAlreadyCredited As Boolean   'flag if an award credit has already been claimed by a prior QSO 
@@ -150,13 +150,13 @@ Public Class Form1
         TmpDXQArray = TmpDXQIndex(DXQArray)   'now we have an index of DX4Win callsigns: first 12 chars call, remainder record pointer
         'copy in two parallel arrays
         Dim JustDXQcallArray(TmpDXQArray.Length)  'first 12 chars
-        Dim DXQCharDateTimeBandMode(TmpDXQArray.Length)   'chars 13 onward: pointer into the DX4Win records
+        Dim JustDXQpointerArray(TmpDXQArray.Length)   'chars 13 onward: pointer into the DX4Win records
         Dim i As Integer
         For i = 0 To TmpDXQArray.Length - 1
             ' Both the index call and QSOCall are 12 characters with padding kept, so they compare
             ' with no trimming.
             JustDXQcallArray(i) = Mid(TmpDXQArray(i), 1, 12)
-            DXQCharDateTimeBandMode(i) = Mid(TmpDXQArray(i), 13)
+            JustDXQpointerArray(i) = Mid(TmpDXQArray(i), 13)
         Next
         'ok, now let's do some searching           
         For LoTWIndex = 0 To LoTWArray.Length - 1   'loop through every LoTW record
@@ -195,7 +195,7 @@ Public Class Form1
             'Use Binary Search to find the first matching call sign, then count to make sure a match to find them all later
             'set DXQStartIndex to Minus 1 if no call found
             DXQStartIndex = FindFirstInstance(QSOCall, JustDXQcallArray)
-            DXQcallstartindex = CountNumberOf(DXQStartIndex, JustDXQcallArray)
+            DXQcallcount = CountNumberOf(DXQStartIndex, JustDXQcallArray)
             'reinitialize AwardAlreadyCredited for this pass
             AwardAlreadyCredited = False
             ' build a CSV record for the AUDIT file for this QSO
@@ -208,13 +208,13 @@ Public Class Form1
                 ' When the count is 0 the loop body never runs and the record falls through to
                 ' NIL. All index entries for one call are assumed to sit next to each other from
                 ' DXQStartIndex on.
-                For DuplicateQSOs = 1 To DXQcallstartindex  'check for duplicate QSOs in DX4Win log (first record plus the count of dupe calls)
+                For DuplicateQSOs = 1 To DXQcallcount  'check for duplicate QSOs in DX4Win log (first record plus the count of dupe calls)
                     If DuplicateQSOs > 1 Then
                         DXQIndex = DXQStartIndex + (DuplicateQSOs - 1) 'on out from return from binary search
                     End If
                     ' Chars 13 onward of the index entry must parse as an integer; otherwise
                     ' Convert throws and the worker stops.
-                    DXQStartPtr = Convert.ToInt32(DXQCharDateTimeBandMode(DXQIndex))
+                    DXQStartPtr = Convert.ToInt32(JustDXQpointerArray(DXQIndex))
                     QSOFound = False
                     'LoTW Card or QSO match. No byte by byte match, Just Band and Mode fields. 
                     If UCase(Mid(LoTWArray(LoTWIndex), 13, 4)) = "LOTW" Then    'handle logic differently for QSLed QSOs and CARD Uploads

@@ -52,10 +52,10 @@ Module LoTWcredit
 
         appdir = My.Application.Info.DirectoryPath
 
-        Using DXFreader As New StreamReader(FileName)
+        Using ADIFreader As New StreamReader(FileName)
             'Step 1, read files
-            Do Until DXFreader.EndOfStream
-                ADIFline = DXFreader.ReadLine
+            Do Until ADIFreader.EndOfStream
+                ADIFline = ADIFreader.ReadLine
                 If ReadFlag Then
                     If Left(ADIFline, 1) = "<" And
                         InStr(ADIFline, ">") > 0 And
@@ -197,10 +197,10 @@ Module LoTWcredit
 
         Dim Creditcounter As Integer = 0
 
-        For Each dummy As String In LoTWArray
+        For Each LoTWRecord As String In LoTWArray
             ' Substring is zero-based, so (12, 4) is the same field as Mid(..., 13, 4). Entries
             ' kept by LoTWFileRead are over 87 characters long, so it is always in range.
-            If dummy.Substring(12, 4) = CreditString Then
+            If LoTWRecord.Substring(12, 4) = CreditString Then
                 Creditcounter += 1
             End If
         Next
@@ -265,14 +265,14 @@ Module LoTWcredit
     End Function
     Function CountNumberOf(ByVal Ptr As Integer, ByVal ThisArray As Array)
 
-        Dim temppointer As Integer = 1
+        Dim tempcount As Integer = 1
 
         If Ptr >= 0 Then
             ' Counts the run of equal neighbours starting at Ptr. For example, {"A","A","A","B"}
             ' with Ptr 0 gives 3. A negative Ptr gives 0.
             Do While Ptr < ThisArray.Length - 1
                 If ThisArray(Ptr) = ThisArray(Ptr + 1) Then
-                    temppointer += 1
+                    tempcount += 1
                 Else
                     Exit Do
                 End If
@@ -280,11 +280,11 @@ Module LoTWcredit
             Loop
         Else
             'the callsign does not show in the qso list
-            temppointer = 0
+            tempcount = 0
         End If
 
 
-        Return temppointer
+        Return tempcount
 
     End Function
     Function ReadToFirstNonDigit(ByVal ThisString As String)
