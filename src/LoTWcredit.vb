@@ -34,23 +34,17 @@ Module LoTWcredit
     Public CurrentDate As Date
 
     Function QSOIgnoreFileRead(ByVal FileName As String)
-        Dim QSOIgnorelines As New List(Of String)
         If My.Computer.FileSystem.FileExists(FileName) Then Return DXQFileRead(FileName)
-        Dim ArrayReturn(QSOIgnorelines.Count - 1) As String
-
-        Return ArrayReturn
+        Return New String() {}
     End Function
 
     Function ADIFfieldNames(ByVal FileName As String)
 
-        Dim appdir As String
         Dim templines As New List(Of String) 'filles with temporary file string lines
         Dim ReadFlag As Boolean = False
         Dim Counter As Integer
         Dim ADIFline As String
 
-
-        appdir = My.Application.Info.DirectoryPath
 
         Using ADIFreader As New StreamReader(FileName)
             'Step 1, read files
@@ -124,7 +118,7 @@ Module LoTWcredit
             ' must match the second pass exactly, or the fill overruns or leaves Nothing slots.
             If InStr("0123456789", Mid(templines(I), 1, 1)) > 0 And
                         Len(RTrim(templines(I))) > 87 And
-                         UCase(Mid(templines(I), 13, 4) = "LOTW" Or Mid(templines(I), 13, 4) = "CARD") Then
+                         (Mid(templines(I), 13, 4) = "LOTW" Or Mid(templines(I), 13, 4) = "CARD") Then
                 NILFlag = False
                 For PointerQSOIgnore = 0 To QSOIgnoreArray.Length - 1
                     ' A line is dropped when its first 12 columns, right-trimmed, equal an ignore
@@ -150,7 +144,7 @@ Module LoTWcredit
 
             If InStr("0123456789", Mid(templines(I), 1, 1)) > 0 And
                         Len(RTrim(templines(I))) > 87 And
-                         UCase(Mid(templines(I), 13, 4) = "LOTW" Or Mid(templines(I), 13, 4) = "CARD") Then
+                         (Mid(templines(I), 13, 4) = "LOTW" Or Mid(templines(I), 13, 4) = "CARD") Then
 
                 NILFlag = False
                 For PointerQSOIgnore = 0 To QSOIgnoreArray.Length - 1
@@ -205,7 +199,7 @@ Module LoTWcredit
             End If
         Next
 
-        Return Int(Creditcounter)
+        Return Creditcounter
 
     End Function
     Function TmpDXQIndex(ByVal DXQtmparray As Array)
